@@ -10,10 +10,11 @@ Public Class ConfigDialog
     Private ButtonArray(2) As Button
 
     Private Sub OK_Button_Click(sender As System.Object, e As System.EventArgs) Handles OK_Button.Click
-        Me.DialogResult = DialogResult.OK
         ConfigData.ComPort = ComboBoxComPort.Text
-        ' The caller sees changes only through this copy into its own object.
+        ' The caller sees changes only through this copy into its own object. It comes before
+        ' DialogResult, whose setter raises FormClosed at once under Mono.
         OriginalConfigData.CopyValues(ConfigData)
+        Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
 

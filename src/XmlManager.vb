@@ -99,7 +99,7 @@ Public Class XmlManager
         ' present.
         Directory.CreateDirectory(accessFilePath)
 
-        Dim fullPath As String = accessFilePath + "\" + fileName
+        Dim fullPath As String = Path.Combine(accessFilePath, fileName)
         Return OpenXmlFile(config, fullPath)
     End Function
 
@@ -107,10 +107,11 @@ Public Class XmlManager
 
         Try
             Dim xmlSerializer As New XmlSerializer(GetType(Config))
-            Dim sr As New StreamReader(fullPath, New UTF8Encoding(False))
-            ' ByRef replaces the caller's object with the deserialized one.
-            config = DirectCast(xmlSerializer.Deserialize(sr), Config)
-            sr.Close()
+            ' ByRef replaces the caller's object with the deserialized one. Using closes the file
+            ' even when it cannot be read, so the fallback below can rewrite it.
+            Using sr As New StreamReader(fullPath, New UTF8Encoding(False))
+                config = DirectCast(xmlSerializer.Deserialize(sr), Config)
+            End Using
 
             SetAccessFileInfo(fullPath)
             ' Repairs only the object in memory; the file on disk keeps its bad values until
@@ -167,7 +168,7 @@ Public Class XmlManager
         Dim xmlSerializer As New XmlSerializer(GetType(Config)) 'Serializerオブジェクトの作成
 
         Try
-            Dim fullPath As String = accessFilePath & "\" & accessFileName
+            Dim fullPath As String = Path.Combine(accessFilePath, accessFileName)
             Dim sw As New StreamWriter(fullPath, False, New UTF8Encoding(False)) 'Streamの作成
             xmlSerializer.Serialize(sw, config) 'Serialize  
             sw.Close() 'Streamを閉じる
@@ -180,7 +181,7 @@ Public Class XmlManager
     ''' Exceptions here are not caught, including when called from OpenXmlFile's handler.
     ''' </summary>
     Public Sub CreateXmlFile(ByRef config As Config, ByVal fileName As String)
-        Dim fullPath As String = accessFilePath & "\" & fileName
+        Dim fullPath As String = Path.Combine(accessFilePath, fileName)
 
         With config
             .ComPort = "COM1"

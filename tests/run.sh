@@ -1,0 +1,13 @@
+#!/usr/bin/env bash
+# Builds the program and runs the tests. Needs a display (DISPLAY, or xvfb-run), socat, and root: the
+# stand-in cable for the tests is a socat pair linked as /dev/ttyUSB7 (the program's port) and
+# /tmp/ylm-test-meter (where the tests play the meter). The test host gets the modem-lines stand-in.
+set -eu
+here=$(cd "$(dirname "$0")" && pwd)
+dotnet build "$here" -nologo
+rm -f /dev/ttyUSB7 /tmp/ylm-test-meter
+socat pty,raw,echo=0,link=/dev/ttyUSB7 pty,raw,echo=0,link=/tmp/ylm-test-meter &
+cable=$!
+trap 'kill $cable' EXIT
+sleep 1
+LD_PRELOAD="$here/bin/Debug/net48/libwinmm.so" dotnet test "$here" --no-build -nologo "$@"

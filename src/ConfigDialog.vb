@@ -31,8 +31,11 @@ Public Class ConfigDialog
         ConfigData = config.Clone
     End Sub
     Private Sub ConfigDialog_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        ' Filling the list selects its first port, and SelectedIndexChanged copies that into
+        ' ConfigData, so the configured port is kept first.
+        Dim comPort As String = ConfigData.ComPort
         GetSerialPortNames()
-        SetSerialPortNames(ConfigData.ComPort)
+        SetSerialPortNames(comPort)
         ' ChartScale must be 0 or 1, the two scale items, or this assignment throws.
         ComboBoxScale.SelectedIndex = ConfigData.ChartScale
         ' Each component must lie in 0 to 255 or FromArgb throws; alpha is always 255.

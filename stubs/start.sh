@@ -8,10 +8,12 @@ top=$(cd "$(dirname "$0")/.." && pwd)
 dotnet build "$top/src" -nologo -v q
 dotnet build "$top/stubs/MeterStandIn" -nologo -v q
 out=$top/src/bin/Debug/net48
-socat pty,raw,echo=0,link="${METER_PORT:-/dev/ttyUSB0}" \
+port=${METER_PORT:-/dev/ttyUSB0}
+[ -L "$port" ] && rm -f "$port"
+socat pty,raw,echo=0,link="$port" \
   EXEC:"mono $top/stubs/MeterStandIn/bin/Debug/net48/MeterStandIn.exe ${1:-YLM-D102H}" &
 cable=$!
 trap 'kill $cable 2>/dev/null' EXIT
-sleep 1
+for _ in $(seq 100); do [ -e "$port" ] && break; sleep 0.1; done
 cd "$out"
 LD_PRELOAD="$out/libwinmm.so" mono LoudnessUtilitySoftware.exe

@@ -6,15 +6,22 @@
  *   timeGetTime - milliseconds from a monotonic clock;
  *   Sleep       - sleeps that many milliseconds.
  *
- * The same library, given to the program as LD_PRELOAD, stands in for the modem lines: Mono's
- * SerialPort.Open sets DTR and RTS with the TIOCM* ioctls, which a pseudo-terminal (the stand-in cable)
- * refuses. Where the real ioctl refuses one of those with ENOTTY, it succeeds here, as on a real port.
+ * The same library, given to the program as LD_PRELOAD, makes the pseudo-terminal of the stand-in cable
+ * take what a real port takes:
+ *   the modem lines - Mono's SerialPort.Open sets DTR and RTS with the TIOCM* ioctls, which a
+ *     pseudo-terminal refuses with ENOTTY; here they succeed;
+ *   parity - a pseudo-terminal drops the parity bit, and glibc's tcsetattr then reports EINVAL although
+ *     the other settings were applied, so a port closed and opened again cannot be opened; here that
+ *     succeeds too. Pseudo-terminals are the devices with majors 136 to 143.
  */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <errno.h>
 #include <stdarg.h>
 #include <sys/ioctl.h>
+#include <sys/stat.h>
+#include <sys/sysmacros.h>
+#include <termios.h>
 #include <time.h>
 
 unsigned int timeGetTime(void)
@@ -49,5 +56,20 @@ int ioctl(int fd, unsigned long request, ...)
             *(int *)argument = 0;
         return 0;
     }
+    return result;
+}
+
+int tcsetattr(int fd, int actions, const struct termios *settings)
+{
+    static int (*real_tcsetattr)(int, int, const struct termios *);
+    struct stat device;
+    int result;
+
+    if (real_tcsetattr == NULL)
+        real_tcsetattr = (int (*)(int, int, const struct termios *))dlsym(RTLD_NEXT, "tcsetattr");
+    result = real_tcsetattr(fd, actions, settings);
+    if (result == -1 && errno == EINVAL && fstat(fd, &device) == 0 && S_ISCHR(device.st_mode) &&
+        major(device.st_rdev) >= 136 && major(device.st_rdev) <= 143)
+        return 0;
     return result;
 }

@@ -8,7 +8,7 @@ Public Class MeterTests
     <Fact>
     Public Sub ConfigDialogOkAppliesSettingsAndCancelChangesNothing()
         RunningProgram.StartOnUi(Sub(f) f.MenuToolStripMenuItem.PerformClick())
-        Dim dialog As ConfigDialog = RunningProgram.Dialog(Of ConfigDialog)()
+        Dim dialog As ConfigDialog = RunningProgram.Dialog(Function() Global.LoudnessUtilitySoftware.My.MyProject.Forms.ConfigDialog)
         RunningProgram.TakeSent(True)
         RunningProgram.OnUi(Sub(f)
                                 Assert.Contains(RunningProgram.PortName, dialog.ComboBoxComPort.Items.Cast(Of String)())
@@ -16,19 +16,23 @@ Public Class MeterTests
                                 dialog.ComboBoxScale.SelectedIndex = 1
                                 ' What the colour dialog would pick.
                                 dialog.ConfigData.IntegratedColorGreen = 128
+                                ' A closed port is opened again, as a changed one is.
+                                f.SerialPortManager1.PortClose()
                                 dialog.OK_Button.PerformClick()
                             End Sub)
         RunningProgram.OnUi(Sub(f)
+                                Assert.True(f.SerialPort.IsOpen)
+                                Assert.Equal("YLM-Utility - [未検出]", f.Text)
                                 Assert.Equal(1, f.ConfigData.ChartScale)
                                 Assert.Equal(18000.0, f.Chart1.ChartAreas(0).AxisX.ScaleView.Size)
                                 Assert.Equal(Color.FromArgb(255, 128, 0), f.TextBoxIntegrated.BackColor)
                                 Assert.Equal(Color.FromArgb(255, 128, 0), f.Chart1.Series("Integrated").Color)
                             End Sub)
-        ' The port did not change: it stays open and the model is asked again.
         Assert.True(RunningProgram.WaitSent(vbCr))
+        Assert.True(RunningProgram.WaitUntil(Function() RunningProgram.OnUi(Function(f) Not dialog.Visible)))
 
         RunningProgram.StartOnUi(Sub(f) f.ButtonConfig.PerformClick())
-        dialog = RunningProgram.Dialog(Of ConfigDialog)()
+        dialog = RunningProgram.Dialog(Function() Global.LoudnessUtilitySoftware.My.MyProject.Forms.ConfigDialog)
         RunningProgram.OnUi(Sub(f)
                                 dialog.ComboBoxScale.SelectedIndex = 0
                                 dialog.Cancel_Button.PerformClick()
@@ -133,7 +137,7 @@ Public Class MeterTests
     Public Sub ThresholdReadShowsTheMeterValuesAndWriteSendsTheEdits()
         RunningProgram.OnUi(Sub(f) f.StopDataCollect())
         RunningProgram.StartOnUi(Sub(f) f.ButtonOpenThreshold.PerformClick())
-        Dim dialog As Threshold = RunningProgram.Dialog(Of Threshold)()
+        Dim dialog As Threshold = RunningProgram.Dialog(Function() Global.LoudnessUtilitySoftware.My.MyProject.Forms.Threshold)
         RunningProgram.TakeSent(True)
         RunningProgram.OnUi(Sub(f) dialog.ButtonRead.PerformClick())
         Assert.True(RunningProgram.WaitSent("R" & vbCr))

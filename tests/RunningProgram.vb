@@ -124,13 +124,14 @@ Public NotInheritable Class RunningProgram
             .Invoke(f.Chart1, New Object() {New MouseEventArgs(button, 1, x, y, 0)})
     End Sub
 
-    Public Shared Function Dialog(Of T As Form)() As T
-        Dim found As T = Nothing
-        WaitUntil(Function()
-                      found = OnUi(Function(f) Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(d) d.Visible))
-                      Return found IsNot Nothing
-                  End Function)
-        Return found
+    ''' <summary>Waits until the program shows the dialog, one of its own default instances (My.Forms).</summary>
+    Public Shared Function Dialog(Of T As Form)(ByVal defaultInstance As Func(Of T)) As T
+        Dim shown As T = Nothing
+        WaitUntil(Function() OnUi(Function(f)
+                                      shown = defaultInstance()
+                                      Return shown.Visible
+                                  End Function))
+        Return shown
     End Function
 End Class
 

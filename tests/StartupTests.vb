@@ -34,7 +34,7 @@ Public Class StartupTests
     <Fact>
     Public Sub VersionDialogShowsIconAndClosesOnOk()
         RunningProgram.StartOnUi(Sub(f) f.VersionToolStripMenuItem.PerformClick())
-        Dim dialog As VersionDialog = RunningProgram.Dialog(Of VersionDialog)()
+        Dim dialog As VersionDialog = RunningProgram.Dialog(Function() Global.LoudnessUtilitySoftware.My.MyProject.Forms.VersionDialog)
         Assert.NotNull(dialog)
         RunningProgram.OnUi(Sub(f)
                                 Assert.NotNull(dialog.LabelVersionIcon.Image)

@@ -5,9 +5,9 @@
 set -eu
 here=$(cd "$(dirname "$0")" && pwd)
 dotnet build "$here" -nologo
-rm -f /dev/ttyUSB7 /tmp/ylm-test-meter
+for link in /dev/ttyUSB7 /tmp/ylm-test-meter; do [ -L "$link" ] && rm -f "$link"; done
 socat pty,raw,echo=0,link=/dev/ttyUSB7 pty,raw,echo=0,link=/tmp/ylm-test-meter &
 cable=$!
 trap 'kill $cable' EXIT
-sleep 1
+for _ in $(seq 100); do [ -e /dev/ttyUSB7 ] && [ -e /tmp/ylm-test-meter ] && break; sleep 0.1; done
 LD_PRELOAD="$here/bin/Debug/net48/libwinmm.so" dotnet test "$here" --no-build -nologo "$@"

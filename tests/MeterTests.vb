@@ -7,7 +7,7 @@ Public Class MeterTests
 
     <Fact>
     Public Sub ConfigDialogOkAppliesSettingsAndCancelChangesNothing()
-        RunningProgram.StartOnUi(Sub(f) f.MenuToolStripMenuItem.PerformClick())
+        Dim opened As IAsyncResult = RunningProgram.StartOnUi(Sub(f) f.MenuToolStripMenuItem.PerformClick())
         Dim dialog As ConfigDialog = RunningProgram.Dialog(Function() Global.LoudnessUtilitySoftware.My.MyProject.Forms.ConfigDialog)
         RunningProgram.TakeSent(True)
         RunningProgram.OnUi(Sub(f)
@@ -29,7 +29,7 @@ Public Class MeterTests
                                 Assert.Equal(Color.FromArgb(255, 128, 0), f.Chart1.Series("Integrated").Color)
                             End Sub)
         Assert.True(RunningProgram.WaitSent(vbCr))
-        Assert.True(RunningProgram.WaitUntil(Function() RunningProgram.OnUi(Function(f) Not dialog.Visible)))
+        Assert.True(opened.AsyncWaitHandle.WaitOne(5000))
 
         RunningProgram.StartOnUi(Sub(f) f.ButtonConfig.PerformClick())
         dialog = RunningProgram.Dialog(Function() Global.LoudnessUtilitySoftware.My.MyProject.Forms.ConfigDialog)

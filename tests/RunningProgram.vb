@@ -70,10 +70,10 @@ Public NotInheritable Class RunningProgram
         Return DirectCast(Form.Invoke(getter, Form), T)
     End Function
 
-    ''' <summary>Starts an action that opens a modal dialog, without waiting for it.</summary>
-    Public Shared Sub StartOnUi(ByVal action As Action(Of MainForm))
-        Form.BeginInvoke(action, Form)
-    End Sub
+    ''' <summary>Starts an action that opens a modal dialog; the result completes when the dialog has closed.</summary>
+    Public Shared Function StartOnUi(ByVal action As Action(Of MainForm)) As IAsyncResult
+        Return Form.BeginInvoke(action, Form)
+    End Function
 
     Public Shared Function WaitUntil(ByVal condition As Func(Of Boolean)) As Boolean
         Dim deadline As DateTime = DateTime.Now.AddSeconds(5)

@@ -7,11 +7,29 @@ Public Class MeterTests
 
     <Fact>
     Public Sub ConfigDialogOkAppliesSettingsAndCancelChangesNothing()
-        Dim opened As IAsyncResult = RunningProgram.StartOnUi(Sub(f) f.MenuToolStripMenuItem.PerformClick())
+        ' The dialog shows the configured port wherever it stands in the machine's list.
+        Dim lastPort As String = IO.Ports.SerialPort.GetPortNames().Last()
+        RunningProgram.OnUi(Sub(f) f.ConfigData.ComPort = lastPort)
+        Dim opened As IAsyncResult = RunningProgram.StartOnUi(Sub(f) f.ButtonConfig.PerformClick())
         Dim dialog As ConfigDialog = RunningProgram.Dialog(Function() Global.LoudnessUtilitySoftware.My.MyProject.Forms.ConfigDialog)
-        RunningProgram.TakeSent(True)
         RunningProgram.OnUi(Sub(f)
                                 Assert.Contains(RunningProgram.PortName, dialog.ComboBoxComPort.Items.Cast(Of String)())
+                                Assert.Equal(lastPort, dialog.ComboBoxComPort.Text)
+                                dialog.ComboBoxScale.SelectedIndex = 1
+                                dialog.Cancel_Button.PerformClick()
+                            End Sub)
+        Assert.True(opened.AsyncWaitHandle.WaitOne(5000))
+        RunningProgram.OnUi(Sub(f)
+                                Assert.True(f.Enabled)
+                                Assert.Equal(lastPort, f.ConfigData.ComPort)
+                                Assert.Equal(0, f.ConfigData.ChartScale)
+                                f.ConfigData.ComPort = RunningProgram.PortName
+                            End Sub)
+
+        RunningProgram.StartOnUi(Sub(f) f.MenuToolStripMenuItem.PerformClick())
+        dialog = RunningProgram.Dialog(Function() Global.LoudnessUtilitySoftware.My.MyProject.Forms.ConfigDialog)
+        RunningProgram.TakeSent(True)
+        RunningProgram.OnUi(Sub(f)
                                 Assert.Equal(RunningProgram.PortName, dialog.ComboBoxComPort.Text)
                                 dialog.ComboBoxScale.SelectedIndex = 1
                                 ' What the colour dialog would pick.
@@ -29,17 +47,8 @@ Public Class MeterTests
                                 Assert.Equal(Color.FromArgb(255, 128, 0), f.Chart1.Series("Integrated").Color)
                             End Sub)
         Assert.True(RunningProgram.WaitSent(vbCr))
-        Assert.True(opened.AsyncWaitHandle.WaitOne(5000))
-
-        RunningProgram.StartOnUi(Sub(f) f.ButtonConfig.PerformClick())
-        dialog = RunningProgram.Dialog(Function() Global.LoudnessUtilitySoftware.My.MyProject.Forms.ConfigDialog)
-        RunningProgram.OnUi(Sub(f)
-                                dialog.ComboBoxScale.SelectedIndex = 0
-                                dialog.Cancel_Button.PerformClick()
-                            End Sub)
         Assert.True(RunningProgram.WaitUntil(Function() RunningProgram.OnUi(Function(f) f.Enabled)))
         RunningProgram.OnUi(Sub(f)
-                                Assert.Equal(1, f.ConfigData.ChartScale)
                                 f.ConfigData.ChartScale = 0
                                 ChartManager.GetInstance().SetConfigData(f.ConfigData, 0)
                             End Sub)

@@ -126,8 +126,6 @@ Public Class ChartManager
     Public Sub SetScrollPosition(ByVal index As Integer)
 
 
-        MainForm.UpdateChart1Time()
-
         ' Once past ScrollStartSize, the view trails the newest point by ScrollStartSize. In the
         ' 1-minute view, index 1000 gives position 500.
         If index <= ScrollStartSize Then
@@ -142,6 +140,8 @@ Public Class ChartManager
             loudnessChart.ChartAreas(0).AxisX.ScaleView.Position = index - ScrollStartSize
 
         End If
+
+        MainForm.UpdateChart1Time()
 
     End Sub
 

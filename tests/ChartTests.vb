@@ -9,8 +9,12 @@ Public Class ChartTests
                                 Dim view As AxisScaleView = f.Chart1.ChartAreas(0).AxisX.ScaleView
                                 f.MoveFirstToolStripMenuItem.PerformClick()
                                 Assert.Equal(1.0, view.Position)
+                                Assert.Equal("00:00:00""1", f.LabelTimeLeft.Text)
+                                Assert.Equal("00:01:00""1", f.LabelTimeRight.Text)
                                 f.ButtonMoveLast.PerformClick()
                                 Assert.Equal(499.0, view.Position)
+                                Assert.Equal("00:00:49""9", f.LabelTimeLeft.Text)
+                                Assert.Equal("00:01:49""9", f.LabelTimeRight.Text)
                             End Sub)
     End Sub
 

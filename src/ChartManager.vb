@@ -115,7 +115,7 @@ Public Class ChartManager
     Public Sub SetAxisXMaximum(ByVal index As Integer)
         If index <= ScrollStartSize Then
             loudnessChart.ChartAreas(0).AxisX.Maximum = ScaleViewSize + ScaleViewSizeOffset
-        ElseIf index >= 72000 - (ScaleViewSize - ScrollStartSize) - ScaleViewSizeOffset Then
+        ElseIf index > 72000 - (ScaleViewSize - ScrollStartSize) - ScaleViewSizeOffset Then
             Return
         Else
             loudnessChart.ChartAreas(0).AxisX.Maximum = ScaleViewSize - ScrollStartSize + index + ScaleViewSizeOffset
@@ -133,7 +133,7 @@ Public Class ChartManager
             loudnessChart.ChartAreas(0).AxisX.ScaleView.Position = 1
 
         ElseIf index >= 72000 - (ScaleViewSize - ScrollStartSize) Then
-            loudnessChart.ChartAreas(0).AxisX.ScaleView.Position = 71400
+            loudnessChart.ChartAreas(0).AxisX.ScaleView.Position = 72000 - ScaleViewSize
 
 
         Else

@@ -16,7 +16,7 @@ Public Class DataSetManager
     ''' The doubled quote is one literal quote character, so the label reads hh:mm:ss"t, with t in
     ''' tenths of a second.
     ''' </summary>
-    Private Time As String = "00:00:00""""0"
+    Private Time As String = "00:00:00""0"
 
     Private ChartManager1 As ChartManager
     Private interval As Integer = 100

@@ -136,9 +136,12 @@ Public Class MainForm
     Private Sub UpdateLoudnessDataForm(ByVal momentary As String, ByVal shortTerm As String, ByVal Integrated As String)
         Dim Index As Integer = DataSetManager1.GetIndex()
         ' Past index 72000 collection stops and the sample that reached it is dropped, so no point
-        ' beyond that index is stored or drawn.
+        ' beyond that index is stored or drawn. As with Stop Drawing, the next start offers the CSV
+        ' export and the menu reads Start Drawing again.
         If Index > 72000 Then
+            DataSetManager1.CsvOutputIs = False
             StopDataCollect()
+            DrawToolStripMenuItem.Text = "Start Drawing(D)"
             Exit Sub
         End If
         Dim IntegratedString, momentaryString, shortTermString As String
@@ -241,6 +244,7 @@ Public Class MainForm
     End Sub
 
     Private Sub ConfigDialog_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+        RemoveHandler ConfigDialog.FormClosed, AddressOf ConfigDialog_FormClosed
         If ConfigDialog.DialogResult = DialogResult.OK Then
             ' ConnectProcess compares the port in use with ConfigData.ComPort, so a port changed
             ' in the dialog forces a reconnect.
@@ -531,6 +535,7 @@ Public Class MainForm
         VersionDialog.ShowDialog()
     End Sub
     Private Sub Version_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+        RemoveHandler VersionDialog.FormClosed, AddressOf Version_FormClosed
         Me.Enabled = True
     End Sub
 
@@ -541,6 +546,7 @@ Public Class MainForm
     End Sub
 
     Private Sub Threshold_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+        RemoveHandler Threshold.FormClosed, AddressOf Threshold_FormClosed
         Me.Enabled = True
     End Sub
 

@@ -16,7 +16,7 @@ Public Class SerialPortManager
     ''' </summary>
     Private timerThread As New System.Threading.Thread(AddressOf DataCollectTimer)
 
-    Private Declare Function timeGetTime Lib "winmm.dll" Alias "timeGetTime" () As Long    'WindowsAPIの関数宣言
+    Private Declare Function timeGetTime Lib "winmm.dll" Alias "timeGetTime" () As UInteger    'WindowsAPIの関数宣言
     Private Declare Sub Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Integer)                      'WindowsAPIの関数宣言
     Public DataSetManager1 As DataSetManager
     Public serialPortReadStr As String = ""                                              'データ受信用
@@ -337,7 +337,7 @@ Public Class SerialPortManager
 
         index += 2
 
-        If str.Length - index < 4 Then
+        If str.Length - index < 5 Then
             Return False
         End If
         pickupStr = str.Substring(index, 5)
@@ -355,7 +355,7 @@ Public Class SerialPortManager
         End If
 
         index += 2
-        If str.Length - index < 4 Then
+        If str.Length - index < 5 Then
             Return False
         End If
         pickupStr = str.Substring(index, 5)
@@ -374,7 +374,7 @@ Public Class SerialPortManager
 
         index += 2
 
-        If str.Length - index < 4 Then
+        If str.Length - index < 5 Then
             Return False
         End If
         pickupStr = str.Substring(index, 5)
@@ -489,7 +489,7 @@ Public Class SerialPortManager
         ' 14 is the length of "Threshold UP  ", including its two trailing spaces.
         index += 14
 
-        If str.Length - index < 4 Then
+        If str.Length - index < 5 Then
             Return False
         End If
         upperThreshold = str.Substring(index, 5)
@@ -509,7 +509,7 @@ Public Class SerialPortManager
 
         index += 14
 
-        If str.Length - index < 4 Then
+        If str.Length - index < 5 Then
             Return False
         End If
         lowerThreshold = str.Substring(index, 5)

@@ -86,7 +86,7 @@ Public Class XmlManager
         result = openFileDialog.ShowDialog()
         If (result = Windows.Forms.DialogResult.OK) Then
             ' Cancel or any other result leaves config untouched and returns False.
-            Return OpenXmlFile(config, openFileDialog.FileName)
+            Return OpenXmlFile(config, openFileDialog.FileName, False)
         ElseIf (result = Windows.Forms.DialogResult.Cancel) Then
             Return False
         Else
@@ -103,7 +103,7 @@ Public Class XmlManager
         Return OpenXmlFile(config, fullPath)
     End Function
 
-    Private Function OpenXmlFile(ByRef config As Config, ByVal fullPath As String)
+    Private Function OpenXmlFile(ByRef config As Config, ByVal fullPath As String, Optional ByVal createWhenUnreadable As Boolean = True)
 
         Try
             Dim xmlSerializer As New XmlSerializer(GetType(Config))
@@ -121,9 +121,10 @@ Public Class XmlManager
             Return True
         Catch ex As Exception
 
-            ' Any failure, including a missing or malformed file, resets config to defaults and
-            ' rewrites config.xml in accessFilePath, even if a different file was chosen.
-            CreateXmlFile(config, "config.xml")
+            ' At start-up a missing or malformed config.xml resets config to defaults and rewrites
+            ' it. A file chosen in the open dialog that cannot be read leaves config and config.xml
+            ' as they are.
+            If createWhenUnreadable Then CreateXmlFile(config, "config.xml")
 
             Return False
         End Try

@@ -68,7 +68,9 @@ Public Class ChartTests
                                 chart.SetAxisXMaximum(71896)
                                 Assert.Equal(71999.0, axis.Maximum)
                                 chart.SetAxisXMaximum(71897)
-                                Assert.Equal(71999.0, axis.Maximum)
+                                Assert.Equal(72000.0, axis.Maximum)
+                                chart.SetAxisXMaximum(71898)
+                                Assert.Equal(72000.0, axis.Maximum)
 
                                 chart.SetScrollPosition(100)
                                 Assert.Equal(1.0, axis.ScaleView.Position)
@@ -83,6 +85,9 @@ Public Class ChartTests
                                 chart.SetConfigData(thirtyMinutes, 1000)
                                 Assert.Equal(18000.0, axis.ScaleView.Size)
                                 Assert.Equal(18003.0, axis.Maximum)
+                                ' At the end of a run the view shows its last 30 minutes.
+                                chart.SetScrollPosition(70000)
+                                Assert.Equal(54000.0, axis.ScaleView.Position)
                                 chart.SetConfigData(f.ConfigData, 0)
                             End Sub)
     End Sub

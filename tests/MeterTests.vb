@@ -118,12 +118,9 @@ Public Class MeterTests
         RunningProgram.TakeSent(True)
         Thread.Sleep(300)
         Assert.DoesNotContain("D", RunningProgram.TakeSent(True))
-        ' The menu still reads Stop Drawing: one click starts a new run, the next stops it.
-        RunningProgram.OnUi(Sub(f)
-                                f.DrawToolStripMenuItem.PerformClick()
-                                f.DrawToolStripMenuItem.PerformClick()
-                                Assert.Equal("Start Drawing(D)", f.DrawToolStripMenuItem.Text)
-                            End Sub)
+        ' As after Stop Drawing, the menu offers a new run, which first offers the CSV export.
+        Assert.Equal("Start Drawing(D)", RunningProgram.OnUi(Function(f) f.DrawToolStripMenuItem.Text))
+        Assert.False(DataSetManager.GetInstance().CsvOutputIs)
         DataSetManager.GetInstance().CsvOutputIs = True
     End Sub
 
@@ -179,10 +176,13 @@ Public Class MeterTests
         RunningProgram.Answer("M,***.*,S,-**.*,I,-**.*" & vbCr)
         Assert.True(RunningProgram.WaitUntil(Function() DataSetManager.GetInstance().GetIndex() = 1))
         Assert.Equal({"xxxx", "xxxx", "xxxx"}, RunningProgram.OnUi(Function(f) {f.LabelMomentary.Text, f.LabelShortTerm.Text, f.LabelIntegrated.Text}))
-        ' Without its integrated value the line is dropped.
+        ' Without its integrated value, or with one cut short, the line is dropped and the next is read.
         RunningProgram.Answer("M,-20.0,S,-21.0" & vbCr)
         Thread.Sleep(300)
         Assert.Equal(1, DataSetManager.GetInstance().GetIndex())
+        RunningProgram.Answer("M,-20.0,S,-21.0,I,-22" & vbCr & "M,-30.0,S,-31.0,I,-32.0" & vbCr)
+        Assert.True(RunningProgram.WaitUntil(Function() DataSetManager.GetInstance().GetIndex() = 2))
+        Assert.Equal({"-30.0", "-31.0", "-32.0"}, RunningProgram.OnUi(Function(f) {f.LabelMomentary.Text, f.LabelShortTerm.Text, f.LabelIntegrated.Text}))
         RunningProgram.OnUi(Sub(f) port.DataCollect(False))
 
         Dim value As String = ""
@@ -190,6 +190,7 @@ Public Class MeterTests
         Assert.Equal("-20.0", value)
         Assert.False(port.AnalyzeLowerthresholdData("Threshold UP  -20.0", value))
         Assert.False(port.AnalyzeLowerthresholdData("Threshold LO  -2", value))
+        Assert.False(port.AnalyzeUpperThresholdData("Threshold UP  -20" & vbCr, value))
     End Sub
 
     <Fact>

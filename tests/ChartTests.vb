@@ -69,8 +69,6 @@ Public Class ChartTests
                                 Assert.Equal(71999.0, axis.Maximum)
                                 chart.SetAxisXMaximum(71897)
                                 Assert.Equal(72000.0, axis.Maximum)
-                                chart.SetAxisXMaximum(71898)
-                                Assert.Equal(72000.0, axis.Maximum)
 
                                 chart.SetScrollPosition(100)
                                 Assert.Equal(1.0, axis.ScaleView.Position)

@@ -4,7 +4,7 @@ Imports System.Xml.Serialization
 
 Public Class DataSetManager
 
-    Private Shared b As DataSetManager = New DataSetManager()
+    Private Shared Instance As DataSetManager = New DataSetManager()
     Private usersPath As String = "C:\Users\"
     Private userName As String = Environment.UserName
     Private savePath As String = usersPath & Environment.UserName & "\AppData\Local\Mellavik\YLM-Utility"
@@ -30,7 +30,7 @@ Public Class DataSetManager
     ''' <summary>Get singleton instance of DataSetManager.</summary>
     ''' <returns>singleton instance of DataSetManager</returns>
     Public Shared Function GetInstance() As DataSetManager
-        Return b
+        Return Instance
     End Function
 
     ''' <summary>

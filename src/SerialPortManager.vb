@@ -37,7 +37,7 @@ Public Class SerialPortManager
     Private DataCollectState As Integer = 0
 
     '基本的にはシングルトンクラス
-    Private Shared c As New SerialPortManager
+    Private Shared Instance As New SerialPortManager
     ''' <summary>
     ''' The constructor is private, so GetInstance is the only way to get the shared instance.
     ''' </summary>
@@ -45,7 +45,7 @@ Public Class SerialPortManager
     End Sub
 
     Public Shared Function GetInstance() As SerialPortManager
-        Return c
+        Return Instance
     End Function
 
 #Region "初期化関連"

@@ -68,7 +68,7 @@ Public Class ConfigDialog
         End If
     End Sub
 
-    Private Sub TextboxIntegratedColor_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonIntegratedColor.Click
+    Private Sub ButtonIntegratedColor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonIntegratedColor.Click
 
         ' ChartColorChanger returns Object, hence the cast; if the picker is cancelled the old
         ' colour is written back.
@@ -79,14 +79,14 @@ Public Class ConfigDialog
     End Sub
 
 
-    Private Sub TextboxMomentaryColor_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonMomentaryColor.Click
+    Private Sub ButtonMomentaryColor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonMomentaryColor.Click
         Dim pickedColor As Color = CType(ChartColorChanger(1), Color)
         ConfigData.MomentaryColorRed = pickedColor.R
         ConfigData.MomentaryColorGreen = pickedColor.G
         ConfigData.MomentaryColorBlue = pickedColor.B
     End Sub
 
-    Private Sub TextboxShortTermColor_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonShortTermColor.Click
+    Private Sub ButtonShortTermColor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonShortTermColor.Click
         Dim pickedColor As Color = CType(ChartColorChanger(2), Color)
         ConfigData.ShortTermColorRed = pickedColor.R
         ConfigData.ShortTermColorGreen = pickedColor.G

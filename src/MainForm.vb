@@ -274,7 +274,7 @@ Public Class MainForm
         Me.Close()
     End Sub
 
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Closing is refused while drawing; the test relies on the exact menu text, so renaming
         ' "Stop Drawing(D)" turns this guard off.
         If DrawToolStripMenuItem.Text = "Stop Drawing(D)" Then
@@ -468,7 +468,7 @@ Public Class MainForm
     Dim ShortTermdBackup As String = "----"
 
     Private Sub Chart1_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseClick
-        Dim Loundness As Double
+        Dim Integrated As Double
         Dim Momentary As Double
         Dim ShortTerm As Double
         Select Case e.Button
@@ -482,14 +482,14 @@ Public Class MainForm
                         ' CType rounds the cursor position to the nearest index with ties to even,
                         ' e.g. 12.5 gives 12 and 13.5 gives 14.
                         Dim index As Integer = CType(Chart1.ChartAreas(0).CursorX.Position, Integer)
-                        ChartManager1.GetLoudnessAtPoint(index, Loundness, Momentary, ShortTerm)
+                        ChartManager1.GetLoudnessAtPoint(index, Integrated, Momentary, ShortTerm)
                         Me.LabelTime.Text = DataSetManager1.ConvertIndexToTime(index)
                         ' The same floor values as the live display, compared after one-decimal
                         ' formatting so a stored -70 still shows as "xxxx".
-                        If Loundness.ToString("F1") = "-70.0" Then
+                        If Integrated.ToString("F1") = "-70.0" Then
                             Me.LabelIntegrated.Text = "xxxx"
                         Else
-                            Me.LabelIntegrated.Text = Loundness.ToString("F1")
+                            Me.LabelIntegrated.Text = Integrated.ToString("F1")
                         End If
                         If Momentary.ToString("F1") = "-100.0" Then
                             Me.LabelMomentary.Text = "xxxx"

@@ -50,7 +50,6 @@ Public Class ConfigDialog
     End Sub
 
     Private Sub GetSerialPortNames()
-        Dim item As String = ""
         ComboBoxComPort.Text = ""
         For Each portName As String In My.Computer.Ports.SerialPortNames
             ComboBoxComPort.Items.Add(portName)

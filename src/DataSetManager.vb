@@ -1,12 +1,10 @@
 Imports System.IO
 Imports System.Text
-Imports System.Xml.Serialization
 
 Public Class DataSetManager
 
     Private Shared Instance As DataSetManager = New DataSetManager()
     Private usersPath As String = "C:\Users\"
-    Private userName As String = Environment.UserName
     Private savePath As String = usersPath & Environment.UserName & "\AppData\Local\Mellavik\YLM-Utility"
 
     Private LoudnessDataTable As New DataTable
@@ -143,8 +141,6 @@ Public Class DataSetManager
         ' Lets the status bar repaint before the write loop blocks the UI thread.
         System.Windows.Forms.Application.DoEvents()
 
-        'シリアル化するクラスを指定するXmlSerializerオブジェクトを作成
-        Dim serializer As New XmlSerializer(GetType(Config))
         Dim colCount, colIndex, colMax As Integer
         Dim row As System.Data.DataRow
         Dim swCsv As StreamWriter

@@ -127,10 +127,10 @@ Public Class MainForm
     End Sub
 
     Public Sub UpdateLoudnessData(ByVal momentary As String, ByVal shortTerm As String, ByVal Integrated As String)
-        Dim Aa As New RecvDataAnaDelegate(AddressOf UpdateLoudnessDataForm)
+        Dim updateDelegate As New RecvDataAnaDelegate(AddressOf UpdateLoudnessDataForm)
         ' Invoke runs UpdateLoudnessDataForm on the form's UI thread and blocks the caller until
         ' it returns, so the labels and chart are only touched from that thread.
-        Dim IAsyncResult As System.IAsyncResult = Me.Invoke(Aa, momentary, shortTerm, Integrated)
+        Me.Invoke(updateDelegate, momentary, shortTerm, Integrated)
     End Sub
 
     Private Sub UpdateLoudnessDataForm(ByVal momentary As String, ByVal shortTerm As String, ByVal Integrated As String)
@@ -178,8 +178,8 @@ Public Class MainForm
     End Sub
 
     Public Sub UpdateModelData(ByVal model As String)
-        Dim Aa As New RecvModelAnaDelegate(AddressOf UpdateModelDataForm)
-        Dim IAsyncResult As System.IAsyncResult = Me.Invoke(Aa, model)
+        Dim updateDelegate As New RecvModelAnaDelegate(AddressOf UpdateModelDataForm)
+        Me.Invoke(updateDelegate, model)
     End Sub
 
     Public Delegate Sub RecvDataAnaDelegate(ByVal momentary As String, ByVal shortTerm As String, ByVal Integrated As String)

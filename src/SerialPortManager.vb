@@ -232,7 +232,6 @@ Public Class SerialPortManager
         For i As Integer = 0 To num
             If tmpByte(i) = &HD Then
                 serialPortReadStr += System.Text.Encoding.UTF8.GetString(tmpByte, head, length)
-                Dim hoge As String = serialPortReadStr
                 ReciveDataAnalyze(serialPortReadStr)
                 serialPortReadStr = ""
 

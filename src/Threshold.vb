@@ -37,10 +37,10 @@ Public Class Threshold
     '*
     Delegate Sub RecvUpperThresholdAnaDelegate(ByVal upperThreshold As String)
     Public Sub UpdateUpperThresholdData(ByVal upperThreshold As String)
-        Dim ti As New RecvUpperThresholdAnaDelegate(AddressOf UpdateUpperThresholdDataForm)
+        Dim updateDelegate As New RecvUpperThresholdAnaDelegate(AddressOf UpdateUpperThresholdDataForm)
         ' Invoke runs the update on the UI thread and waits; it throws if the form's handle is
         ' gone.
-        Invoke(ti, upperThreshold)
+        Invoke(updateDelegate, upperThreshold)
     End Sub
 
     Private Sub UpdateUpperThresholdDataForm(ByVal upperThreshold As String)
@@ -50,8 +50,8 @@ Public Class Threshold
 
     Delegate Sub RecvLowerThresholdAnaDelegate(ByVal lowerThreshold As String)
     Public Sub UpdateLowerThresholdData(ByVal lowerThreshold As String)
-        Dim ti As New RecvLowerThresholdAnaDelegate(AddressOf UpdateLowerThresholdDataForm)
-        Invoke(ti, lowerThreshold)
+        Dim updateDelegate As New RecvLowerThresholdAnaDelegate(AddressOf UpdateLowerThresholdDataForm)
+        Invoke(updateDelegate, lowerThreshold)
     End Sub
 
     Private Sub UpdateLowerThresholdDataForm(ByVal lowerThreshold As String)

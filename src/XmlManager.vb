@@ -22,11 +22,10 @@ Public Class XmlManager
     Public Sub Initialize()
         accessFileName = "config.xml"
 
-        Dim emp1 As String = "C:\Users\"
-        Dim emp2 As String = Environment.UserName 'ユーザー名を取得
-        Dim emp3 As String = "\AppData\Local\Mellavik\YLM-Utility"
+        Dim usersPath As String = "C:\Users\"
+        Dim appDataPath As String = "\AppData\Local\Mellavik\YLM-Utility"
         ' Default folder under the user's local application data.
-        accessFilePath = emp1 & Environment.UserName & emp3
+        accessFilePath = usersPath & Environment.UserName & appDataPath
     End Sub
 
     Private Sub SetAccessFileInfo(ByVal fullPath As String)

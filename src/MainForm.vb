@@ -183,7 +183,7 @@ Public Class MainForm
     End Sub
 
     Public Delegate Sub RecvDataAnaDelegate(ByVal momentary As String, ByVal shortTerm As String, ByVal Integrated As String)
-    Public Delegate Sub RecvModelAnaDelegate(ByVal mdoel As String)
+    Public Delegate Sub RecvModelAnaDelegate(ByVal model As String)
 
     Public Enum EModel
         NONE
@@ -414,7 +414,7 @@ Public Class MainForm
         TimeBackup = Me.LabelTime.Text
         IntegratedBackup = Me.LabelIntegrated.Text
         MomentaryBackup = Me.LabelMomentary.Text
-        ShortTermdBackup = Me.LabelShortTerm.Text
+        ShortTermBackup = Me.LabelShortTerm.Text
         ToolTipButton.SetToolTip(Me.ButtonDataCollect, "Start graph drawing.")
     End Sub
 
@@ -465,7 +465,7 @@ Public Class MainForm
     Dim TimeBackup As String = "00:00:00""0"
     Dim IntegratedBackup As String = "----"
     Dim MomentaryBackup As String = "----"
-    Dim ShortTermdBackup As String = "----"
+    Dim ShortTermBackup As String = "----"
 
     Private Sub Chart1_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseClick
         Dim Integrated As Double
@@ -523,7 +523,7 @@ Public Class MainForm
                     Me.LabelTime.Text = TimeBackup
                     Me.LabelIntegrated.Text = IntegratedBackup
                     Me.LabelMomentary.Text = MomentaryBackup
-                    Me.LabelShortTerm.Text = ShortTermdBackup
+                    Me.LabelShortTerm.Text = ShortTermBackup
                 End If
         End Select
 

@@ -232,7 +232,7 @@ Public Class SerialPortManager
         For i As Integer = 0 To num
             If tmpByte(i) = &HD Then
                 serialPortReadStr += System.Text.Encoding.UTF8.GetString(tmpByte, head, length)
-                ReciveDataAnalyze(serialPortReadStr)
+                ReceiveDataAnalyze(serialPortReadStr)
                 serialPortReadStr = ""
 
                 head = i + 1
@@ -256,7 +256,7 @@ Public Class SerialPortManager
     ''' Replies are routed by the WaitState set by the last command sent. callerForm or
     ''' ThresholdDialog must be set before replies in those states arrive.
     ''' </summary>
-    Private Sub ReciveDataAnalyze(ByVal str As String)
+    Private Sub ReceiveDataAnalyze(ByVal str As String)
         Select Case WaitState
             Case IWaitState.None
             Case IWaitState.Model
@@ -290,7 +290,7 @@ Public Class SerialPortManager
                 If retUp = True Then
                     ThresholdDialog.UpdateUpperThresholdData(upperThresholdData)
                 End If
-                retLo = AnalyzeLowerthresholdData(str, lowerThresholdData)
+                retLo = AnalyzeLowerThresholdData(str, lowerThresholdData)
                 If retLo = True Then
                     ThresholdDialog.UpdateLowerThresholdData(lowerThresholdData)
                 End If
@@ -496,7 +496,7 @@ Public Class SerialPortManager
         Return True
     End Function
 
-    Public Function AnalyzeLowerthresholdData(ByVal str As String, ByRef lowerThreshold As String) As Object
+    Public Function AnalyzeLowerThresholdData(ByVal str As String, ByRef lowerThreshold As String) As Object
         Dim index As Integer
         Dim dataStr As String
 

@@ -188,8 +188,8 @@ Public Class MeterTests
         Dim value As String = ""
         Assert.True(port.AnalyzeUpperThresholdData("Threshold UP  -20.0", value))
         Assert.Equal("-20.0", value)
-        Assert.False(port.AnalyzeLowerthresholdData("Threshold UP  -20.0", value))
-        Assert.False(port.AnalyzeLowerthresholdData("Threshold LO  -2", value))
+        Assert.False(port.AnalyzeLowerThresholdData("Threshold UP  -20.0", value))
+        Assert.False(port.AnalyzeLowerThresholdData("Threshold LO  -2", value))
         Assert.False(port.AnalyzeUpperThresholdData("Threshold UP  -20" & vbCr, value))
     End Sub
 

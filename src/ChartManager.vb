@@ -71,7 +71,7 @@ Public Class ChartManager
             With scaleView
                 ' 600 points across one minute is ten points a second. Gridlines every 100 points
                 ' fall every ten seconds.
-                .Size = 600
+                .Size = ScaleViewSizeMax1min
             End With
             With Axisx
                 .MajorGrid.Interval = 100
@@ -87,7 +87,7 @@ Public Class ChartManager
             With scaleView
                 ' 18000 points is thirty minutes at ten points a second, with a gridline every
                 ' five minutes.
-                .Size = 18000
+                .Size = ScaleViewSizeMax30min
             End With
             With Axisx
                 .MajorGrid.Interval = 3000
@@ -115,7 +115,7 @@ Public Class ChartManager
     Public Sub SetAxisXMaximum(ByVal index As Integer)
         If index <= ScrollStartSize Then
             loudnessChart.ChartAreas(0).AxisX.Maximum = ScaleViewSize + ScaleViewSizeOffset
-        ElseIf index > 72000 - (ScaleViewSize - ScrollStartSize) - ScaleViewSizeOffset Then
+        ElseIf index > Common.MaxSampleData - (ScaleViewSize - ScrollStartSize) - ScaleViewSizeOffset Then
             Return
         Else
             loudnessChart.ChartAreas(0).AxisX.Maximum = ScaleViewSize - ScrollStartSize + index + ScaleViewSizeOffset
@@ -132,8 +132,8 @@ Public Class ChartManager
 
             loudnessChart.ChartAreas(0).AxisX.ScaleView.Position = 1
 
-        ElseIf index >= 72000 - (ScaleViewSize - ScrollStartSize) Then
-            loudnessChart.ChartAreas(0).AxisX.ScaleView.Position = 72000 - ScaleViewSize
+        ElseIf index >= Common.MaxSampleData - (ScaleViewSize - ScrollStartSize) Then
+            loudnessChart.ChartAreas(0).AxisX.ScaleView.Position = Common.MaxSampleData - ScaleViewSize
 
 
         Else
@@ -154,7 +154,7 @@ Public Class ChartManager
             LoudnessDataClear()
         End If
 
-        If index > 72000 Then
+        If index > Common.MaxSampleData Then
             Return
         End If
 

@@ -41,7 +41,7 @@ Public Class MainForm
 
         ' config.xml is read into ConfigData before the managers are set up; SetConfigDataToModule
         ' applies it to them last.
-        XmlManager1.OpenXmlFileWithFormLoad(ConfigData, "config.xml")
+        XmlManager1.OpenXmlFileWithFormLoad(ConfigData, Common.DefaultConfigFileName)
         SerialPortManager1.initialize()
         SerialPortManager1.SetMainForm(Me)
         DataSetManager1.initialize()
@@ -138,7 +138,7 @@ Public Class MainForm
         ' Past index 72000 collection stops and the sample that reached it is dropped, so no point
         ' beyond that index is stored or drawn. As with Stop Drawing, the next start offers the CSV
         ' export and the menu reads Start Drawing again.
-        If Index > 72000 Then
+        If Index > Common.MaxSampleData Then
             DataSetManager1.CsvOutputIs = False
             StopDataCollect()
             DrawToolStripMenuItem.Text = "Start Drawing(D)"
@@ -148,17 +148,17 @@ Public Class MainForm
 
         ' The floor check is an exact string match: "-70.0" for integrated and "-100.0" for
         ' momentary and short term; any other spelling of the same number is shown as it is.
-        If Integrated = "-70.0" Then
+        If Integrated = Common.InvalidDataIntegrated Then
             IntegratedString = "xxxx"
         Else
             IntegratedString = Integrated
         End If
-        If momentary = "-100.0" Then
+        If momentary = Common.InvalidDataLoudness Then
             momentaryString = "xxxx"
         Else
             momentaryString = momentary
         End If
-        If shortTerm = "-100.0" Then
+        If shortTerm = Common.InvalidDataLoudness Then
             shortTermString = "xxxx"
         Else
             shortTermString = shortTerm
@@ -397,7 +397,7 @@ Public Class MainForm
         ' StopDataCollect enables them again.
         ChangeControlEnable(False)
         ' Index 5 is the stop image in ImageListButton.
-        ButtonDataCollect.ImageIndex = 5
+        ButtonDataCollect.ImageIndex = Common.EButtonImageIndex.DataCollectStop
         SerialPortManager1.DataCollect(DataCollectState)
         ToolTipButton.SetToolTip(Me.ButtonDataCollect, "Stop graph drawing.")
     End Sub
@@ -405,9 +405,9 @@ Public Class MainForm
     Public Sub StopDataCollect()
         DataCollectState = False
         ChangeControlEnable(True)
-        ButtonDataCollect.ImageIndex = 8
+        ButtonDataCollect.ImageIndex = Common.EButtonImageIndex.SaveCsv
         ' Index 4 is the play image in ImageListButton and is the value left on the button.
-        ButtonDataCollect.ImageIndex = 4
+        ButtonDataCollect.ImageIndex = Common.EButtonImageIndex.DataCollectStart
         SerialPortManager1.DataCollect(DataCollectState)
         ' The labels are saved so a right click on the chart can restore them after the cursor has
         ' shown a past point.
@@ -450,7 +450,7 @@ Public Class MainForm
     ''' </summary>
     Public Sub UpdateChart1Time()
         Me.LabelTimeLeft.Text = DataSetManager1.ConvertIndexToTime(CType(Me.Chart1.ChartAreas(0).AxisX.Crossing, Integer))
-        If ConfigData.ChartScale = 0 Then
+        If ConfigData.ChartScale = Common.EChartScale._1Min Then
             Me.LabelTimeRight.Text = DataSetManager1.ConvertIndexToTime(CType(Me.Chart1.ChartAreas(0).AxisX.Crossing + 10 * 60, Integer))
         Else
             Me.LabelTimeRight.Text = DataSetManager1.ConvertIndexToTime(CType(Me.Chart1.ChartAreas(0).AxisX.Crossing + 10 * 30 * 60, Integer))
@@ -486,17 +486,17 @@ Public Class MainForm
                         Me.LabelTime.Text = DataSetManager1.ConvertIndexToTime(index)
                         ' The same floor values as the live display, compared after one-decimal
                         ' formatting so a stored -70 still shows as "xxxx".
-                        If Integrated.ToString("F1") = "-70.0" Then
+                        If Integrated.ToString("F1") = Common.InvalidDataIntegrated Then
                             Me.LabelIntegrated.Text = "xxxx"
                         Else
                             Me.LabelIntegrated.Text = Integrated.ToString("F1")
                         End If
-                        If Momentary.ToString("F1") = "-100.0" Then
+                        If Momentary.ToString("F1") = Common.InvalidDataLoudness Then
                             Me.LabelMomentary.Text = "xxxx"
                         Else
                             Me.LabelMomentary.Text = Momentary.ToString("F1")
                         End If
-                        If ShortTerm.ToString("F1") = "-100.0" Then
+                        If ShortTerm.ToString("F1") = Common.InvalidDataLoudness Then
                             Me.LabelShortTerm.Text = "xxxx"
                         Else
                             Me.LabelShortTerm.Text = ShortTerm.ToString("F1")

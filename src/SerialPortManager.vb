@@ -34,7 +34,7 @@ Public Class SerialPortManager
     ''' 0 means idle, 1 means polling with "D" every tenth of a second, and 2 makes the timer thread
     ''' return.
     ''' </summary>
-    Private DataCollectState As Integer = 0
+    Private DataCollectState As Integer = Common.EDataCollectTimer.Idle
 
     '基本的にはシングルトンクラス
     Private Shared Instance As New SerialPortManager
@@ -57,7 +57,7 @@ Public Class SerialPortManager
     Public Sub ExitTimerThread()
         ' The loop sees this on its next pass, within about 16 ms. A finished thread cannot be
         ' started again, so initialize must not be called after this.
-        DataCollectState = 2 'スレッド終了状態へ移行
+        DataCollectState = Common.EDataCollectTimer.WaitForExit 'スレッド終了状態へ移行
     End Sub
     Public Sub SetMainForm(ByVal mf As MainForm)
         callerForm = mf
@@ -142,14 +142,14 @@ Public Class SerialPortManager
     ''' </summary>
     Public Sub DataCollect(ByVal ctrl As Boolean)
         If ctrl = True Then
-            DataCollectState = 1
+            DataCollectState = Common.EDataCollectTimer.Run
             WaitState = IWaitState.LoudnessData
             Dim sendStr As String
             sendStr = "D"
             sendStr += vbCr
             SerialSendWithString(sendStr)
         Else
-            DataCollectState = 0
+            DataCollectState = Common.EDataCollectTimer.Idle
             WaitState = IWaitState.None
         End If
 
@@ -166,7 +166,7 @@ Public Class SerialPortManager
         While 1
             tgtickNow = (timeGetTime() Mod 1000) \ 100             'Now時刻を更新
             Console.Write((timeGetTime() Mod 1000).ToString("D3") + vbCr)   '表示用
-            If DataCollectState = 1 Then
+            If DataCollectState = Common.EDataCollectTimer.Run Then
                 If tgtickPre <> tgtickNow Then                  'pre時刻と，Now時刻が異なっていたら
                     ' A wrap from 9 to 0 gives a difference of exactly 9. Any other backward step,
                     ' or a forward step over 1 such as 3 to 5, means a slot was skipped.
@@ -187,7 +187,7 @@ Public Class SerialPortManager
                     SerialSendWithString(sendStr)
 
                 End If
-            ElseIf DataCollectState = 2 Then
+            ElseIf DataCollectState = Common.EDataCollectTimer.WaitForExit Then
                 Exit Sub
             End If
 
@@ -341,7 +341,7 @@ Public Class SerialPortManager
         End If
         pickupStr = str.Substring(index, 5)
         If pickupStr = "***.*" Or pickupStr = "-**.*" Then
-            momentary = "-100.0"
+            momentary = Common.InvalidDataLoudness
         Else
             momentary = pickupStr
         End If
@@ -359,7 +359,7 @@ Public Class SerialPortManager
         End If
         pickupStr = str.Substring(index, 5)
         If pickupStr = "***.*" Or pickupStr = "-**.*" Then
-            shortTerm = "-100.0"
+            shortTerm = Common.InvalidDataLoudness
         Else
             shortTerm = pickupStr
         End If
@@ -378,7 +378,7 @@ Public Class SerialPortManager
         End If
         pickupStr = str.Substring(index, 5)
         If pickupStr = "***.*" Or pickupStr = "-**.*" Then
-            Integrated = "-70.0"
+            Integrated = Common.InvalidDataIntegrated
         Else
             Integrated = pickupStr
         End If

@@ -20,7 +20,7 @@ Public Class XmlManager
     End Function
 
     Public Sub Initialize()
-        accessFileName = "config.xml"
+        accessFileName = Common.DefaultConfigFileName
 
         Dim usersPath As String = "C:\Users\"
         Dim appDataPath As String = "\AppData\Local\Mellavik\YLM-Utility"
@@ -42,9 +42,9 @@ Public Class XmlManager
         End If
 
         ' config.ChartScale チェック
-        If (config.ChartScale <> 0) And (config.ChartScale <> 1) Then
+        If (config.ChartScale <> Common.EChartScale._1Min) And (config.ChartScale <> Common.EChartScale._30Min) Then
             ' Only scales 0 and 1 are valid; anything else falls back to 0.
-            config.ChartScale = 0
+            config.ChartScale = Common.EChartScale._1Min
         End If
 
         ' config.IntegratedColorRed チェック
@@ -123,7 +123,7 @@ Public Class XmlManager
             ' At start-up a missing or malformed config.xml resets config to defaults and rewrites
             ' it. A file chosen in the open dialog that cannot be read leaves config and config.xml
             ' as they are.
-            If createWhenUnreadable Then CreateXmlFile(config, "config.xml")
+            If createWhenUnreadable Then CreateXmlFile(config, Common.DefaultConfigFileName)
 
             Return False
         End Try
@@ -186,7 +186,7 @@ Public Class XmlManager
         With config
             .ComPort = "COM1"
 
-            .ChartScale = 0
+            .ChartScale = Common.EChartScale._1Min
 
             .IntegratedColorRed = 255
             .IntegratedColorGreen = 0

@@ -41,7 +41,8 @@ Public Class Common
     Public Const InvalidDataLoudness As String = "-100.0"
     Public Const InvalidDataIntegrated As String = "-70.0"
     ''' <summary>
-    ''' ChartManager uses the same 72000 limit as a literal.
+    ''' The last sample index of a run: MainForm stops collecting past it, and ChartManager draws no
+    ''' point past it.
     ''' </summary>
     Public Const MaxSampleData As Integer = 72000
 End Class

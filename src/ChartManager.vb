@@ -186,13 +186,13 @@ Public Class ChartManager
     End Sub
 
     ''' <summary>
-    ''' xValue is used as a point position, not an X value. CInt rounds it, and an index past the
-    ''' last point throws.
+    ''' index is a point position, not an X value. CInt rounds it, and an index past the last
+    ''' point throws.
     ''' </summary>
-    Public Sub GetLoudnessAtPoint(ByVal xValue As Double, ByRef integrated As Double, ByRef momentary As Double, ByRef shortTerm As Double)
-        integrated = loudnessChart.Series("Integrated").Points(CInt(xValue)).YValues(0)
-        momentary = loudnessChart.Series("Momentary").Points(CInt(xValue)).YValues(0)
-        shortTerm = loudnessChart.Series("Short term").Points(CInt(xValue)).YValues(0)
+    Public Sub GetLoudnessAtPoint(ByVal index As Double, ByRef integrated As Double, ByRef momentary As Double, ByRef shortTerm As Double)
+        integrated = loudnessChart.Series("Integrated").Points(CInt(index)).YValues(0)
+        momentary = loudnessChart.Series("Momentary").Points(CInt(index)).YValues(0)
+        shortTerm = loudnessChart.Series("Short term").Points(CInt(index)).YValues(0)
     End Sub
 
     ''' <summary>

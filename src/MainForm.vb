@@ -12,7 +12,7 @@ Public Class MainForm
     Public IntegratedColor, MomentaryColor, ShortTermColor As Color
     Dim DataCollectState As Boolean = False
 
-    Private Sub Mainform_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+    Private Sub MainForm_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         ' A minimized form reports a tiny size, and the subtractions below would give negative
         ' sizes and positions.
         If WindowState = FormWindowState.Minimized Then
